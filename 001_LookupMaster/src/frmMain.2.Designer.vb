@@ -1,0 +1,57 @@
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents sndText As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Command1 As System.Windows.Forms.Button
+    Friend WithEvents Timer As System.Windows.Forms.Timer
+    Friend WithEvents Command4 As System.Windows.Forms.Button
+    Friend WithEvents Command3 As System.Windows.Forms.Button
+    Friend WithEvents Command2 As System.Windows.Forms.Button
+    Friend WithEvents Command5 As System.Windows.Forms.Button
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents WebBrowser2 As System.Windows.Forms.WebBrowser
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents WebBrowser3 As System.Windows.Forms.WebBrowser
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
+    Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
+    Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents WebBrowser4 As System.Windows.Forms.WebBrowser
+    Friend WithEvents ErrorProvider1 As ErrorProvider
+    Friend WithEvents ContextMenuStrip1 As ContextMenuStrip
+    Friend WithEvents Label6 As Label
+    Friend WithEvents HamQTHxmlToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents HamQTHadifToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents HamCallToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents QRZxmlToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents QRZCQxmlStripSeparator5 As ToolStripSeparator
+    Friend WithEvents SetupToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents ClearToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents OptionToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AutoTransferOnLookupToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents FieldsToTransferOnLookupToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents NameToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents QTHToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents StateToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents CNTYToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents GridToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents IOTAToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents CheckAllToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents UncheckAllToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents OverwriteOnLogbookUpdateToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents LookupWindowDataFontToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents LookupMasterVer10ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents QRZRUxmlToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents WebBrowser5 As WebBrowser
+    Friend WithEvents TextBox5 As TextBox
+End Class

@@ -486,7 +486,7 @@ SkipRest:
         IOTAToolStripMenuItem1.Checked = False
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
         Me.Activate()
     End Sub
 

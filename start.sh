@@ -10,7 +10,15 @@ x=()
 export MONO_IOMAP=all
 case "${1:-}" in
 LookupMaster)
-    exec "${x[@]}" env LD_LIBRARY_PATH="$stubs" mono "$stubs/WinApi.exe" "$PWD/001_LookupMaster/src/bin/Debug/net48/LookupMaster.exe" ;;
+    # The lookup services' stand-in answers on LOOKUP_PORT, for the browser engine's stand-in
+    # and, as a proxy, for eQSL's file.
+    port=${LOOKUP_PORT:-8077}
+    LOOKUP_PORT=$port mono stubs/LookupServer/bin/Debug/net48/LookupServer.exe &
+    server=$!
+    trap 'kill $server' EXIT
+    "${x[@]}" env LD_LIBRARY_PATH="$stubs" MONO_BROWSER_ENGINE=webkit MONO_PATH="$PWD/stubs/WebEngine/bin/Debug/net48" \
+        LOOKUP_SERVER="http://127.0.0.1:$port" http_proxy="http://127.0.0.1:$port" \
+        mono "$stubs/WinApi.exe" "$PWD/001_LookupMaster/src/bin/Debug/net48/LookupMaster.exe" ;;
 SummaryFT8Mini)
     exec "${x[@]}" env LD_PRELOAD="$stubs/libuser32.so" mono "$PWD/002_SummaryFT8Mini/src/bin/Debug/net48/SummaryFT8Mini.exe" ;;
 *)

@@ -41,79 +41,79 @@ Partial Class frmHamCall
         Me.Label1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Label1.Location = New System.Drawing.Point(8, 6)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(270, 16)
+        Me.Label1.Size = New System.Drawing.Size(200, 19)
         Me.Label1.TabIndex = 0
         '
         'Label2
         '
         Me.Label2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label2.Location = New System.Drawing.Point(8, 23)
+        Me.Label2.Location = New System.Drawing.Point(8, 26)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(270, 16)
+        Me.Label2.Size = New System.Drawing.Size(200, 19)
         Me.Label2.TabIndex = 1
         '
         'Label3
         '
         Me.Label3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label3.Location = New System.Drawing.Point(8, 40)
+        Me.Label3.Location = New System.Drawing.Point(8, 46)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(270, 16)
+        Me.Label3.Size = New System.Drawing.Size(200, 19)
         Me.Label3.TabIndex = 2
         '
         'Label4
         '
         Me.Label4.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label4.Location = New System.Drawing.Point(8, 57)
+        Me.Label4.Location = New System.Drawing.Point(8, 66)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(270, 16)
+        Me.Label4.Size = New System.Drawing.Size(200, 19)
         Me.Label4.TabIndex = 3
         '
         'Label5
         '
         Me.Label5.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label5.Location = New System.Drawing.Point(8, 74)
+        Me.Label5.Location = New System.Drawing.Point(8, 86)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(270, 16)
+        Me.Label5.Size = New System.Drawing.Size(200, 19)
         Me.Label5.TabIndex = 4
         '
         'Label6
         '
         Me.Label6.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label6.Location = New System.Drawing.Point(8, 91)
+        Me.Label6.Location = New System.Drawing.Point(8, 106)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(270, 16)
+        Me.Label6.Size = New System.Drawing.Size(200, 19)
         Me.Label6.TabIndex = 5
         '
         'Label7
         '
         Me.Label7.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label7.Location = New System.Drawing.Point(8, 108)
+        Me.Label7.Location = New System.Drawing.Point(8, 126)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(270, 16)
+        Me.Label7.Size = New System.Drawing.Size(200, 19)
         Me.Label7.TabIndex = 6
         '
         'Label18
         '
         Me.Label18.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label18.Location = New System.Drawing.Point(8, 125)
+        Me.Label18.Location = New System.Drawing.Point(8, 146)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(270, 16)
+        Me.Label18.Size = New System.Drawing.Size(200, 19)
         Me.Label18.TabIndex = 7
         '
         'Label20
         '
         Me.Label20.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label20.Location = New System.Drawing.Point(8, 142)
+        Me.Label20.Location = New System.Drawing.Point(8, 166)
         Me.Label20.Name = "Label20"
-        Me.Label20.Size = New System.Drawing.Size(270, 16)
+        Me.Label20.Size = New System.Drawing.Size(200, 19)
         Me.Label20.TabIndex = 8
         '
         'Label21
         '
         Me.Label21.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label21.Location = New System.Drawing.Point(8, 159)
+        Me.Label21.Location = New System.Drawing.Point(8, 186)
         Me.Label21.Name = "Label21"
-        Me.Label21.Size = New System.Drawing.Size(270, 16)
+        Me.Label21.Size = New System.Drawing.Size(200, 19)
         Me.Label21.TabIndex = 9
         '
         'Button1
@@ -121,7 +121,7 @@ Partial Class frmHamCall
         Me.Button1.Text = "Button1"
         Me.Button1.UseVisualStyleBackColor = True
         Me.Button1.Enabled = False
-        Me.Button1.Location = New System.Drawing.Point(8, 180)
+        Me.Button1.Location = New System.Drawing.Point(8, 210)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(62, 25)
         Me.Button1.TabIndex = 10
@@ -131,7 +131,7 @@ Partial Class frmHamCall
         Me.Button2.Text = "Button2"
         Me.Button2.UseVisualStyleBackColor = True
         Me.Button2.Enabled = False
-        Me.Button2.Location = New System.Drawing.Point(76, 180)
+        Me.Button2.Location = New System.Drawing.Point(76, 210)
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(62, 25)
         Me.Button2.TabIndex = 11
@@ -140,7 +140,7 @@ Partial Class frmHamCall
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 15.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(286, 209)
+        Me.ClientSize = New System.Drawing.Size(286, 239)
         Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.Label21)

@@ -44,63 +44,63 @@ Partial Class frmHamQTHadif
         Me.Label1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Label1.Location = New System.Drawing.Point(8, 6)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(270, 16)
+        Me.Label1.Size = New System.Drawing.Size(200, 19)
         Me.Label1.TabIndex = 0
         '
         'Label2
         '
         Me.Label2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label2.Location = New System.Drawing.Point(8, 23)
+        Me.Label2.Location = New System.Drawing.Point(8, 26)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(270, 16)
+        Me.Label2.Size = New System.Drawing.Size(200, 19)
         Me.Label2.TabIndex = 1
         '
         'Label3
         '
         Me.Label3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label3.Location = New System.Drawing.Point(8, 40)
+        Me.Label3.Location = New System.Drawing.Point(8, 46)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(270, 16)
+        Me.Label3.Size = New System.Drawing.Size(200, 19)
         Me.Label3.TabIndex = 2
         '
         'Label4
         '
         Me.Label4.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label4.Location = New System.Drawing.Point(8, 57)
+        Me.Label4.Location = New System.Drawing.Point(8, 66)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(270, 16)
+        Me.Label4.Size = New System.Drawing.Size(200, 19)
         Me.Label4.TabIndex = 3
         '
         'Label5
         '
         Me.Label5.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label5.Location = New System.Drawing.Point(8, 74)
+        Me.Label5.Location = New System.Drawing.Point(8, 86)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(270, 16)
+        Me.Label5.Size = New System.Drawing.Size(200, 19)
         Me.Label5.TabIndex = 4
         '
         'Label6
         '
         Me.Label6.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label6.Location = New System.Drawing.Point(8, 91)
+        Me.Label6.Location = New System.Drawing.Point(8, 106)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(270, 16)
+        Me.Label6.Size = New System.Drawing.Size(200, 19)
         Me.Label6.TabIndex = 5
         '
         'Label7
         '
         Me.Label7.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label7.Location = New System.Drawing.Point(8, 108)
+        Me.Label7.Location = New System.Drawing.Point(8, 126)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(270, 16)
+        Me.Label7.Size = New System.Drawing.Size(200, 19)
         Me.Label7.TabIndex = 6
         '
         'Label18
         '
         Me.Label18.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label18.Location = New System.Drawing.Point(8, 125)
+        Me.Label18.Location = New System.Drawing.Point(8, 146)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(270, 16)
+        Me.Label18.Size = New System.Drawing.Size(200, 19)
         Me.Label18.TabIndex = 7
         '
         'Label8
@@ -109,7 +109,7 @@ Partial Class frmHamQTHadif
         Me.Label8.Text = "QSL"
         Me.Label8.BackColor = System.Drawing.Color.Gray
         Me.Label8.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.Label8.Location = New System.Drawing.Point(8, 142)
+        Me.Label8.Location = New System.Drawing.Point(214, 6)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(60, 19)
         Me.Label8.TabIndex = 8
@@ -120,7 +120,7 @@ Partial Class frmHamQTHadif
         Me.Label9.Text = "LoTW"
         Me.Label9.BackColor = System.Drawing.Color.Gray
         Me.Label9.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.Label9.Location = New System.Drawing.Point(74, 142)
+        Me.Label9.Location = New System.Drawing.Point(214, 26)
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(60, 19)
         Me.Label9.TabIndex = 9
@@ -131,7 +131,7 @@ Partial Class frmHamQTHadif
         Me.Label10.Text = "eQSL"
         Me.Label10.BackColor = System.Drawing.Color.Gray
         Me.Label10.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.Label10.Location = New System.Drawing.Point(140, 142)
+        Me.Label10.Location = New System.Drawing.Point(214, 46)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(60, 19)
         Me.Label10.TabIndex = 10

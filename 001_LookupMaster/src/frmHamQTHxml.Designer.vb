@@ -46,79 +46,79 @@ Partial Class frmHamQTHxml
         Me.Label1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Label1.Location = New System.Drawing.Point(8, 6)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(270, 16)
+        Me.Label1.Size = New System.Drawing.Size(200, 19)
         Me.Label1.TabIndex = 0
         '
         'Label2
         '
         Me.Label2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label2.Location = New System.Drawing.Point(8, 23)
+        Me.Label2.Location = New System.Drawing.Point(8, 26)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(270, 16)
+        Me.Label2.Size = New System.Drawing.Size(200, 19)
         Me.Label2.TabIndex = 1
         '
         'Label3
         '
         Me.Label3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label3.Location = New System.Drawing.Point(8, 40)
+        Me.Label3.Location = New System.Drawing.Point(8, 46)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(270, 16)
+        Me.Label3.Size = New System.Drawing.Size(200, 19)
         Me.Label3.TabIndex = 2
         '
         'Label4
         '
         Me.Label4.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label4.Location = New System.Drawing.Point(8, 57)
+        Me.Label4.Location = New System.Drawing.Point(8, 66)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(270, 16)
+        Me.Label4.Size = New System.Drawing.Size(200, 19)
         Me.Label4.TabIndex = 3
         '
         'Label5
         '
         Me.Label5.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label5.Location = New System.Drawing.Point(8, 74)
+        Me.Label5.Location = New System.Drawing.Point(8, 86)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(270, 16)
+        Me.Label5.Size = New System.Drawing.Size(200, 19)
         Me.Label5.TabIndex = 4
         '
         'Label6
         '
         Me.Label6.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label6.Location = New System.Drawing.Point(8, 91)
+        Me.Label6.Location = New System.Drawing.Point(8, 106)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(270, 16)
+        Me.Label6.Size = New System.Drawing.Size(200, 19)
         Me.Label6.TabIndex = 5
         '
         'Label7
         '
         Me.Label7.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label7.Location = New System.Drawing.Point(8, 108)
+        Me.Label7.Location = New System.Drawing.Point(8, 126)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(270, 16)
+        Me.Label7.Size = New System.Drawing.Size(200, 19)
         Me.Label7.TabIndex = 6
         '
         'Label18
         '
         Me.Label18.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label18.Location = New System.Drawing.Point(8, 125)
+        Me.Label18.Location = New System.Drawing.Point(8, 146)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(270, 16)
+        Me.Label18.Size = New System.Drawing.Size(200, 19)
         Me.Label18.TabIndex = 7
         '
         'Label20
         '
         Me.Label20.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label20.Location = New System.Drawing.Point(8, 142)
+        Me.Label20.Location = New System.Drawing.Point(8, 166)
         Me.Label20.Name = "Label20"
-        Me.Label20.Size = New System.Drawing.Size(270, 16)
+        Me.Label20.Size = New System.Drawing.Size(200, 19)
         Me.Label20.TabIndex = 8
         '
         'Label22
         '
         Me.Label22.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Label22.Location = New System.Drawing.Point(8, 159)
+        Me.Label22.Location = New System.Drawing.Point(8, 186)
         Me.Label22.Name = "Label22"
-        Me.Label22.Size = New System.Drawing.Size(270, 16)
+        Me.Label22.Size = New System.Drawing.Size(200, 19)
         Me.Label22.TabIndex = 9
         '
         'Label8
@@ -127,7 +127,7 @@ Partial Class frmHamQTHxml
         Me.Label8.Text = "QSL"
         Me.Label8.BackColor = System.Drawing.Color.Gray
         Me.Label8.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.Label8.Location = New System.Drawing.Point(8, 176)
+        Me.Label8.Location = New System.Drawing.Point(214, 6)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(60, 19)
         Me.Label8.TabIndex = 10
@@ -138,7 +138,7 @@ Partial Class frmHamQTHxml
         Me.Label9.Text = "LoTW"
         Me.Label9.BackColor = System.Drawing.Color.Gray
         Me.Label9.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.Label9.Location = New System.Drawing.Point(74, 176)
+        Me.Label9.Location = New System.Drawing.Point(214, 26)
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(60, 19)
         Me.Label9.TabIndex = 11
@@ -149,7 +149,7 @@ Partial Class frmHamQTHxml
         Me.Label10.Text = "eQSL"
         Me.Label10.BackColor = System.Drawing.Color.Gray
         Me.Label10.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.Label10.Location = New System.Drawing.Point(140, 176)
+        Me.Label10.Location = New System.Drawing.Point(214, 46)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(60, 19)
         Me.Label10.TabIndex = 12
@@ -159,7 +159,7 @@ Partial Class frmHamQTHxml
         Me.TextBox1.Enabled = False
         Me.TextBox1.Multiline = True
         Me.TextBox1.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
-        Me.TextBox1.Location = New System.Drawing.Point(8, 207)
+        Me.TextBox1.Location = New System.Drawing.Point(8, 210)
         Me.TextBox1.Name = "TextBox1"
         Me.TextBox1.Size = New System.Drawing.Size(270, 60)
         Me.TextBox1.TabIndex = 13
@@ -169,7 +169,7 @@ Partial Class frmHamQTHxml
         Me.Button1.Text = "Button1"
         Me.Button1.UseVisualStyleBackColor = True
         Me.Button1.Enabled = False
-        Me.Button1.Location = New System.Drawing.Point(8, 273)
+        Me.Button1.Location = New System.Drawing.Point(8, 276)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(62, 25)
         Me.Button1.TabIndex = 14
@@ -179,7 +179,7 @@ Partial Class frmHamQTHxml
         Me.Button2.Text = "Button2"
         Me.Button2.UseVisualStyleBackColor = True
         Me.Button2.Enabled = False
-        Me.Button2.Location = New System.Drawing.Point(76, 273)
+        Me.Button2.Location = New System.Drawing.Point(76, 276)
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(62, 25)
         Me.Button2.TabIndex = 15
@@ -189,7 +189,7 @@ Partial Class frmHamQTHxml
         Me.Button3.Text = "Button3"
         Me.Button3.UseVisualStyleBackColor = True
         Me.Button3.Enabled = False
-        Me.Button3.Location = New System.Drawing.Point(144, 273)
+        Me.Button3.Location = New System.Drawing.Point(144, 276)
         Me.Button3.Name = "Button3"
         Me.Button3.Size = New System.Drawing.Size(62, 25)
         Me.Button3.TabIndex = 16

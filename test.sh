@@ -16,5 +16,8 @@ out=$PWD/Tests/bin/Debug/net48
 runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
 # The tests' settings files go to a home of their own.
 export HOME=$(mktemp -d)
+lookup=http://127.0.0.1:18077
 timeout 1200 xvfb-run -a env LD_LIBRARY_PATH="$out" LD_PRELOAD="$out/libuser32.so" MONO_IOMAP=all \
+    MONO_BROWSER_ENGINE=webkit MONO_PATH="$PWD/stubs/WebEngine/bin/Debug/net48" LOOKUP_PORT=18077 \
+    LOOKUP_SERVER=$lookup http_proxy=$lookup \
     mono "$runner" "$out/Tests.dll" -parallel none

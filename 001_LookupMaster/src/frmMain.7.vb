@@ -187,6 +187,7 @@ SkipRest:
         adifGrid = "<GRIDSQUARE:" & Str(Len(strGrid)) & ">" & strGrid
 
         strIOTA = ""
+        adifIOTA = "<IOTA:" & Str(Len(strIOTA)) & ">" & strIOTA
 
 
         '<mqsl>1</mqsl>

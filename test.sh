@@ -20,4 +20,4 @@ lookup=http://127.0.0.1:18077
 timeout 1200 xvfb-run -a env LD_LIBRARY_PATH="$out" LD_PRELOAD="$out/libuser32.so" MONO_IOMAP=all \
     MONO_BROWSER_ENGINE=webkit MONO_PATH="$PWD/stubs/WebEngine/bin/Debug/net48" LOOKUP_PORT=18077 \
     LOOKUP_SERVER=$lookup http_proxy=$lookup \
-    mono "$runner" "$out/Tests.dll" -parallel none
+    mono --debug "$runner" "$out/Tests.dll" -parallel none

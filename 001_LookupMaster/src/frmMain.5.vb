@@ -149,7 +149,7 @@ Partial Public Class frmMain
         Else
             strIOTA = ""
         End If
-        adifGrid = "<GRIDSQUARE:" & Str(Len(strGrid)) & ">" & strGrid
+        adifIOTA = "<IOTA:" & Str(Len(strIOTA)) & ">" & strIOTA
         ' These checks only ever turn a label green. HamQTHadifAllClear is what sets them back to
         ' gray.
         If InStr(TextBox3.Text, "<QSL:1>Y") <> 0 Then

@@ -15,10 +15,7 @@ Public Class Logger32Tests
     ''' lookup services' stand-in runs on the LOOKUP_PORT setting.
     ''' </summary>
     Friend Shared Function Connect(Optional taken As String = "", Optional lookupOnStartup As Boolean = False) As (Main As frmMain, Logger As Logger32)
-        If server Is Nothing Then
-            server = New LookupServer.Server(AppDomain.CurrentDomain.BaseDirectory)
-            server.Start(CInt(Environment.GetEnvironmentVariable("LOOKUP_PORT")))
-        End If
+        Serve()
         LookupMaster.My.MyProject.Forms.frmMain.Close()
         For Each f In Application.OpenForms.OfType(Of Logger32)().ToList()
             f.Close()
@@ -34,6 +31,14 @@ Public Class Logger32Tests
         form.CheckAllToolStripMenuItem.PerformClick()
         Return (form, logger)
     End Function
+
+    ''' <summary>Starts the lookup services' stand-in at the LOOKUP_PORT setting, once.</summary>
+    Friend Shared Sub Serve()
+        If server Is Nothing Then
+            server = New LookupServer.Server(AppDomain.CurrentDomain.BaseDirectory)
+            server.Start(CInt(Environment.GetEnvironmentVariable("LOOKUP_PORT")))
+        End If
+    End Sub
 
     ''' <summary>Selects the service in the menu; one already checked is first unchecked.</summary>
     Friend Shared Sub Choose(item As ToolStripMenuItem)

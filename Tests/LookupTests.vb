@@ -136,7 +136,7 @@ Public Class LookupTests
                    ' Outside the USA the state slot holds the QTH, and there is no state.
                    Lookup(c.Logger, "UA3ABC")
                    Assert.True(WaitFor(Function() c.Main.Label5.Text = "UA3ABC found"))
-                   Assert.Equal("Ivan|Moscow||R3ABC", Labels(window, 2, 3, 4, 21))
+                   Assert.Equal("Ivan|Moscow|||R3ABC", Labels(window, 2, 3, 4, 7, 21))
 
                    Lookup(c.Logger, "N0XYZ")
                    Assert.True(WaitFor(Function() c.Main.Label5.Text = "N0XYZ not found"))
@@ -195,5 +195,28 @@ Public Class LookupTests
                    Assert.True(WaitFor(Function() c.Main.Label12.BackColor = Color.LightGreen AndAlso Module1.idString <> "expired"))
                    Assert.Equal("", c.Main.Label5.Text)
                End Sub)
+    End Sub
+
+    <Fact>
+    Sub DownloadsTheAGListFromEQSL()
+        Dim target = TempFile("AG.txt", "")
+        File.Delete(target)
+        UI.Run(Sub()
+                   Serve()
+                   Dim form = LookupMasterTests.Main()
+                   ' Answers the save dialog with the target file, as a user would.
+                   Dim answer As New Timer With {.Interval = 200}
+                   AddHandler answer.Tick,
+                       Sub()
+                           Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)
+                           If dialog Is Nothing Then Exit Sub
+                           answer.Stop()
+                           dialog.Controls.OfType(Of ComboBox)().First(Function(b) b.Text = "AGMemberListDated.txt").Text = target
+                           dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                       End Sub
+                   answer.Start()
+                   form.ToolStripMenuItem3.PerformClick()
+               End Sub)
+        Assert.Equal(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AGMemberListDated.txt")), File.ReadAllText(target))
     End Sub
 End Class

@@ -206,7 +206,7 @@ Public Class Server
 
     ''' <summary>
     ''' HamCall's raw reply: each field follows its marker character, and every marker from 181 to
-    ''' 219 is written, so each field ends at the next one.
+    ''' 218 is written, so each field ends at the next one; the IOTA reference after 218 comes last.
     ''' </summary>
     Private Function HamCall(query As Dictionary(Of String, String)) As String
         If LogIn("HamCall", Arg(query, "username"), Arg(query, "password")) Is Nothing Then Return "ERROR: login incorrect or expired"
@@ -219,7 +219,7 @@ Public Class Server
             {192, If(us, Field(r, "state"), Field(r, "addr2"))}, {198, Field(r, "county")}, {202, Field(r, "grid")},
             {204, Field(r, "othercall")}, {208, Field(r, "qslmgr")}, {218, Field(r, "iota")}}
         Dim reply As New StringBuilder(UCase(Arg(query, "callsign")))
-        For code = 181 To 219
+        For code = 181 To 218
             reply.Append(ChrW(code)).Append(If(values.ContainsKey(code), values(code), ""))
         Next
         Return reply.ToString()

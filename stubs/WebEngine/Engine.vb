@@ -44,6 +44,11 @@ Public Class Engine
     Public Sub Shutdown()
     End Sub
 
+    ' Mono's control reloads whenever its form is enabled again, as around every modal dialog.
+    ' The reply stays as it is, as it does on Windows, rather than being fetched and handled again.
+    Public Sub Reload(options As ReloadOption)
+    End Sub
+
     Public Sub add_LoadFinished(handler As LoadFinishedEventHandler)
         loadFinished = CType([Delegate].Combine(loadFinished, handler), LoadFinishedEventHandler)
     End Sub

@@ -91,4 +91,28 @@ Public Class LookupMasterTests
                    form.CheckAllToolStripMenuItem.PerformClick()
                End Sub)
     End Sub
+
+    <Fact>
+    Sub StartLoadsTheSettingsAndOpensSetupForACheckedServiceWithoutCredentials()
+        UI.Run(Sub()
+                   LookupMaster.My.MyProject.Forms.frmMain.Close()
+                   Setup().Hide()
+                   With LookupMaster.My.MySettings.Default
+                       .QRZxml = False
+                       .HamQTHxml = False
+                       .HamQTHadif = False
+                       .HamCall = True
+                       .QRZRUxml = False
+                       .QRZCQxml = False
+                       .userName4 = ""
+                       .TransferGrid = False
+                   End With
+                   Dim form = Main()
+                   Assert.True(form.HamCallToolStripMenuItem1.Checked)
+                   Assert.False(form.GridToolStripMenuItem1.Checked)
+                   Assert.Equal("HamCall", form.Label6.Text)
+                   Assert.True(Setup().Visible)
+                   form.CheckAllToolStripMenuItem.PerformClick()
+               End Sub)
+    End Sub
 End Class

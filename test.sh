@@ -4,7 +4,7 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 missing=""
-for p in mono-complete xvfb xauth xdg-utils; do
+for p in mono-complete libmono-2.0-dev pkgconf gcc xvfb xauth xdg-utils; do
     dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"
 done
 if [ -n "$missing" ]; then
@@ -20,4 +20,6 @@ lookup=http://127.0.0.1:18077
 timeout 1200 xvfb-run -a env LD_LIBRARY_PATH="$out" LD_PRELOAD="$out/libuser32.so" MONO_IOMAP=all \
     MONO_BROWSER_ENGINE=webkit MONO_PATH="$PWD/stubs/WebEngine/bin/Debug/net48" LOOKUP_PORT=18077 \
     LOOKUP_SERVER=$lookup http_proxy=$lookup \
-    mono --debug "$runner" "$out/Tests.dll" -parallel none
+    mono --debug "$runner" "$out/Tests.dll" -parallel none | tee "$HOME/tests.log"
+# The runner's summary as one closing line.
+awk '/Total:/ { gsub(",", ""); print $3 - $5 - $7 - $9 " passed, " $5 + $7 " failed" }' "$HOME/tests.log"

@@ -46,6 +46,14 @@ Public Class Logger32Tests
         item.PerformClick()
     End Sub
 
+    ''' <summary>Selects QRZxml with the stand-in's user and waits for the login.</summary>
+    Private Shared Sub LogInToQRZxml(form As frmMain)
+        Module1.userName = "qrzuser"
+        Module1.passWord = "qrzpass"
+        Choose(form.QRZxmlToolStripMenuItem1)
+        Assert.True(WaitFor(Function() form.Label12.BackColor = Color.LightGreen))
+    End Sub
+
     ''' <summary>The call typed into Logger32 and sent for lookup.</summary>
     Friend Shared Sub Lookup(logger As Logger32, callsign As String)
         logger.txtCall.Text = callsign
@@ -88,10 +96,7 @@ Public Class Logger32Tests
     Sub TransfersOnlyWithAutoTransferAndNoLogbookUpdate()
         UI.Run(Sub()
                    Dim c = Connect()
-                   Module1.userName = "qrzuser"
-                   Module1.passWord = "qrzpass"
-                   Choose(c.Main.QRZxmlToolStripMenuItem1)
-                   Assert.True(WaitFor(Function() c.Main.Label12.BackColor = Color.LightGreen))
+                   LogInToQRZxml(c.Main)
                    If c.Main.AutoTransferOnLookupToolStripMenuItem1.Checked Then c.Main.AutoTransferOnLookupToolStripMenuItem1.PerformClick()
                    Dim adif = "<NAME: 4>Jack<QTH: 6>Boston<STATE: 2>MA<CNTY: 7>Suffolk<GRIDSQUARE: 6>FN42aa<IOTA: 6>NA-046"
 
@@ -123,10 +128,7 @@ Public Class Logger32Tests
     Sub ClearsFromLogger32AndToLogger32()
         UI.Run(Sub()
                    Dim c = Connect()
-                   Module1.userName = "qrzuser"
-                   Module1.passWord = "qrzpass"
-                   Choose(c.Main.QRZxmlToolStripMenuItem1)
-                   Assert.True(WaitFor(Function() c.Main.Label12.BackColor = Color.LightGreen))
+                   LogInToQRZxml(c.Main)
                    Lookup(c.Logger, "K1ABC")
                    Dim window = LookupMaster.My.MyProject.Forms.frmQRZxml
                    Assert.True(WaitFor(Function() window.Visible AndAlso window.Label1.Text = "Jack"))

@@ -49,7 +49,7 @@ Public Class Logger32Tests
     ''' <summary>Selects QRZxml with the stand-in's user and waits for the login.</summary>
     Private Shared Sub LogInToQRZxml(form As frmMain)
         Module1.userName = "qrzuser"
-        Module1.passWord = "qrzpass"
+        Module1.passWord = "qrz&pass"
         Choose(form.QRZxmlToolStripMenuItem1)
         Assert.True(WaitFor(Function() form.Label12.BackColor = Color.LightGreen))
     End Sub
@@ -98,7 +98,7 @@ Public Class Logger32Tests
                    Dim c = Connect()
                    LogInToQRZxml(c.Main)
                    If c.Main.AutoTransferOnLookupToolStripMenuItem1.Checked Then c.Main.AutoTransferOnLookupToolStripMenuItem1.PerformClick()
-                   Dim adif = "<NAME: 4>Jack<QTH: 6>Boston<STATE: 2>MA<CNTY: 7>Suffolk<GRIDSQUARE: 6>FN42aa<IOTA: 6>NA-046"
+                   Dim adif = "<NAME:4>Jack<QTH:6>Boston<STATE:2>MA<CNTY:7>Suffolk<GRIDSQUARE:6>FN42aa<IOTA:6>NA-046"
 
                    Lookup(c.Logger, "K1ABC")
                    Assert.True(WaitFor(Function() c.Main.Label9.Text = adif))

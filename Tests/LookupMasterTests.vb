@@ -80,14 +80,14 @@ Public Class LookupMasterTests
 
                    form.NameToolStripMenuItem1.PerformClick()
                    form.GridToolStripMenuItem1.PerformClick()
-                   Module1.adifName = "<NAME: 3>Bob"
-                   Module1.adifQTH = "<QTH: 6>Boston"
-                   Module1.adifState = "<STATE: 2>MA"
-                   Module1.adifCNTY = "<CNTY: 7>Suffolk"
-                   Module1.adifGrid = "<GRIDSQUARE: 6>FN42aa"
-                   Module1.adifIOTA = "<IOTA: 6>NA-046"
+                   Module1.adifName = "<NAME:3>Bob"
+                   Module1.adifQTH = "<QTH:6>Boston"
+                   Module1.adifState = "<STATE:2>MA"
+                   Module1.adifCNTY = "<CNTY:7>Suffolk"
+                   Module1.adifGrid = "<GRIDSQUARE:6>FN42aa"
+                   Module1.adifIOTA = "<IOTA:6>NA-046"
                    GetType(frmMain).GetMethod("TransferCheck", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, Nothing)
-                   Assert.Equal("<NAME: 3>Bob<GRIDSQUARE: 6>FN42aa", form.Label9.Text)
+                   Assert.Equal("<NAME:3>Bob<GRIDSQUARE:6>FN42aa", form.Label9.Text)
                    form.CheckAllToolStripMenuItem.PerformClick()
                End Sub)
     End Sub

@@ -26,7 +26,7 @@ Public Class LookupTests
                    Assert.True(WaitFor(Function() c.Main.Label13.Text = " Username/password incorrect"))
                    Assert.Equal(Color.Red, c.Main.Label12.BackColor)
 
-                   Module1.passWord = "qrzpass"
+                   Module1.passWord = "qrz&pass"
                    Choose(c.Main.QRZxmlToolStripMenuItem1)
                    Assert.True(WaitFor(Function() c.Main.Label12.BackColor = Color.LightGreen))
                    Assert.Equal("Dec 31 2026", LookupMasterTests.Setup().Label1.Text)
@@ -39,7 +39,13 @@ Public Class LookupTests
                    Assert.True(window.Button2.Enabled)
                    Assert.Equal("Biography for K1ABC", Module1.strBio)
                    Assert.Equal("To: K1ABC,John Smith,12 Main St,Boston  MA 02101,United States", window.TextBox1.Text)
-                   Assert.Equal("<NAME: 4>Jack<QTH: 6>Boston<STATE: 2>MA<CNTY: 7>Suffolk<GRIDSQUARE: 6>FN42aa<IOTA: 6>NA-046", c.Main.Label9.Text)
+                   Assert.Equal("<NAME:4>Jack<QTH:6>Boston<STATE:2>MA<CNTY:7>Suffolk<GRIDSQUARE:6>FN42aa<IOTA:6>NA-046", c.Main.Label9.Text)
+
+                   ' A four-character grid ends at its closing tag.
+                   Lookup(c.Logger, "W1AW")
+                   Assert.True(WaitFor(Function() c.Main.Label5.Text = "W1AW found"))
+                   Assert.Equal("FN31", window.Label6.Text)
+                   Assert.Contains("<GRIDSQUARE:4>FN31<", c.Main.Label9.Text)
 
                    Lookup(c.Logger, "N0XYZ")
                    Assert.True(WaitFor(Function() c.Main.Label5.Text = "N0XYZ not found"))
@@ -63,7 +69,7 @@ Public Class LookupTests
                    Assert.True(WaitFor(Function() c.Main.Label13.Text = "Username or Password error"))
                    Assert.Equal(Color.Red, c.Main.Label12.BackColor)
 
-                   Module1.passWord2 = "hqpass"
+                   Module1.passWord2 = "hq&pass"
                    Choose(c.Main.HamQTHxmlToolStripMenuItem1)
                    Assert.True(WaitFor(Function() c.Main.Label12.BackColor = Color.LightGreen))
 
@@ -73,7 +79,7 @@ Public Class LookupTests
                    ' Germany: the DOK gives state and county.
                    Assert.Equal("Hans|Hans Meier|Berlin|D|01|JO62qm||Germany|D01", Labels(window, 1, 2, 3, 4, 5, 6, 7, 18, 22))
                    Assert.Equal("G-G", Green(window, 8, 9, 10))
-                   Assert.Equal("<NAME: 4>Hans<QTH: 6>Berlin<STATE: 1>D<CNTY: 2>01<GRIDSQUARE: 6>JO62qm<IOTA: 0>", c.Main.Label9.Text)
+                   Assert.Equal("<NAME:4>Hans<QTH:6>Berlin<STATE:1>D<CNTY:2>01<GRIDSQUARE:6>JO62qm<IOTA:0>", c.Main.Label9.Text)
 
                    Lookup(c.Logger, "N0XYZ")
                    Assert.True(WaitFor(Function() c.Main.Label5.Text = "N0XYZ not found"))
@@ -100,14 +106,14 @@ Public Class LookupTests
                    Assert.True(WaitFor(Function() c.Main.Label13.Text = "Username or Password error"))
                    Assert.Equal(Color.Red, c.Main.Label12.BackColor)
 
-                   Module1.passWord3 = "hqpass"
+                   Module1.passWord3 = "hq&pass"
                    Lookup(c.Logger, "K1ABC")
                    Assert.True(WaitFor(Function() c.Main.Label5.Text = "K1ABC found"))
                    Dim window = LookupMaster.My.MyProject.Forms.frmHamQTHadif
                    Assert.Equal("Jack|John Smith|Boston|MA|Suffolk|FN42aa|NA-046|United States", Labels(window, 1, 2, 3, 4, 5, 6, 7, 18))
                    Assert.Equal("GG-", Green(window, 8, 9, 10))
                    Assert.Equal("To: K1ABC,John Smith,12 Main St,Boston MA 02101", window.TextBox1.Text)
-                   Assert.Equal("<NAME: 4>Jack<QTH: 6>Boston<STATE: 2>MA<CNTY: 7>Suffolk<GRIDSQUARE: 6>FN42aa<IOTA: 6>NA-046", c.Main.Label9.Text)
+                   Assert.Equal("<NAME:4>Jack<QTH:6>Boston<STATE:2>MA<CNTY:7>Suffolk<GRIDSQUARE:6>FN42aa<IOTA:6>NA-046", c.Main.Label9.Text)
 
                    Lookup(c.Logger, "N0XYZ")
                    Assert.True(WaitFor(Function() c.Main.Label5.Text = "N0XYZ not found"))
@@ -126,12 +132,12 @@ Public Class LookupTests
                    Assert.True(WaitFor(Function() c.Main.Label13.Text = "Log in error or expired"))
                    Assert.Equal(Color.Red, c.Main.Label12.BackColor)
 
-                   Module1.passWord4 = "hcpass"
+                   Module1.passWord4 = "hc&pass"
                    Lookup(c.Logger, "K1ABC")
                    Assert.True(WaitFor(Function() c.Main.Label5.Text = "K1ABC found"))
                    Dim window = LookupMaster.My.MyProject.Forms.frmHamCall
                    Assert.Equal("K1ABC|John|Boston|MA|Suffolk|FN42aa|NA-046|USA|W1QSL|", Labels(window, 1, 2, 3, 4, 5, 6, 7, 18, 20, 21))
-                   Assert.Equal("<NAME: 4>John<QTH: 6>Boston<STATE: 2>MA<CNTY: 7>Suffolk<GRIDSQUARE: 6>FN42aa<IOTA: 6>NA-046", c.Main.Label9.Text)
+                   Assert.Equal("<NAME:4>John<QTH:6>Boston<STATE:2>MA<CNTY:7>Suffolk<GRIDSQUARE:6>FN42aa<IOTA:6>NA-046", c.Main.Label9.Text)
 
                    ' Outside the USA the state slot holds the QTH, and there is no state.
                    Lookup(c.Logger, "UA3ABC")
@@ -148,7 +154,7 @@ Public Class LookupTests
         UI.Run(Sub()
                    Dim c = Connect()
                    Module1.userName5 = "ruuser"
-                   Module1.passWord5 = "rupass"
+                   Module1.passWord5 = "ru&pass"
                    Choose(c.Main.QRZRUxmlToolStripMenuItem1)
                    Assert.True(WaitFor(Function() c.Main.Label12.BackColor = Color.LightGreen))
 
@@ -157,7 +163,12 @@ Public Class LookupTests
                    Dim window = LookupMaster.My.MyProject.Forms.frmQRZRUxml
                    Assert.Equal("UA3ABC|Ivan|MO|12|KO85sr|R3ABC", Labels(window, 1, 2, 4, 5, 6, 18))
                    Assert.Equal("-GG", Green(window, 8, 9, 10))
-                   Assert.Equal("<NAME: 4>Ivan<QTH: 0><STATE: 2>MO<CNTY: 2>12<GRIDSQUARE: 6>KO85sr<IOTA: 0>", c.Main.Label9.Text)
+                   Assert.Equal("<NAME:4>Ivan<QTH:0><STATE:2>MO<CNTY:2>12<GRIDSQUARE:6>KO85sr<IOTA:0>", c.Main.Label9.Text)
+
+                   ' Without an English name the first word of the name is kept.
+                   Lookup(c.Logger, "K1ABC")
+                   Assert.True(WaitFor(Function() c.Main.Label5.Text = "K1ABC found"))
+                   Assert.Equal("John", window.Label2.Text)
 
                    Lookup(c.Logger, "N0XYZ")
                    Assert.True(WaitFor(Function() c.Main.Label5.Text = "N0XYZ not found"))
@@ -174,7 +185,7 @@ Public Class LookupTests
                    Assert.True(WaitFor(Function() c.Main.Label13.Text = "Password incorrect"))
                    Assert.Equal(Color.Red, c.Main.Label12.BackColor)
 
-                   Module1.passWord6 = "cqpass"
+                   Module1.passWord6 = "cq&pass"
                    Choose(c.Main.QRZCQxmlToolStripMenuItem1)
                    Assert.True(WaitFor(Function() c.Main.Label12.BackColor = Color.LightGreen))
                    Assert.Equal("2027-06-30", LookupMasterTests.Setup().Label22.Text)
@@ -184,7 +195,11 @@ Public Class LookupTests
                    Dim window = LookupMaster.My.MyProject.Forms.frmQRZCQxml
                    Assert.Equal("K1ABC|John|Boston|MA|Suffolk|FN42aa|United States|2027-06-30", Labels(window, 1, 2, 3, 4, 5, 6, 18, 22))
                    Assert.Equal("GGG-", Green(window, 23, 8, 9, 10))
-                   Assert.Equal("<NAME: 4>John<QTH: 6>Boston<STATE: 2>MA<CNTY: 7>Suffolk<GRIDSQUARE: 6>FN42aa<IOTA: 0>", c.Main.Label9.Text)
+                   Assert.Equal("<NAME:4>John<QTH:6>Boston<STATE:2>MA<CNTY:7>Suffolk<GRIDSQUARE:6>FN42aa<IOTA:0>", c.Main.Label9.Text)
+
+                   Lookup(c.Logger, "W1AW")
+                   Assert.True(WaitFor(Function() c.Main.Label5.Text = "W1AW  found"))
+                   Assert.Equal("FN31", window.Label6.Text)
 
                    Lookup(c.Logger, "N0XYZ")
                    Assert.True(WaitFor(Function() c.Main.Label5.Text = "N0XYZ not found"))

@@ -11,7 +11,9 @@ Public Class SummaryFT8MiniTests
         "<CALL:5>KH6AA<QSO_DATE:8:D>20220301<MODE:3>FT8<DXCC:3>110<CQZ:2>31<STATE:2>HI<GRIDSQUARE:4>BL11<QSL_RCVD:1>Y<EOR>" & vbCrLf &
         "<CALL:5>VE1AA<QSO_DATE:8:D>20230101<MODE:3>FT8<DXCC:1>1<CQZ:1>5<STATE:2>NS<GRIDSQUARE:4>FN84<LOTW_QSL_RCVD:1>Y<EOR>" & vbCrLf &
         "<CALL:5>XX0XX<QSO_DATE:8:D>20230102<MODE:3>FT8<DXCC:2>91<CQZ:2>00<GRIDSQUARE:4>FN84<EOR>" & vbCrLf &
-        "<CALL:5>W1AAA<QSO_DATE:8:D>20230103<MODE:2>CW<DXCC:3>291<CQZ:1>5<STATE:2>CT<GRIDSQUARE:4>FN31<EOR>" & vbCrLf
+        "<CALL:5>W1AAA<QSO_DATE:8:D>20230103<MODE:2>CW<DXCC:3>291<CQZ:1>5<STATE:2>CT<GRIDSQUARE:4>FN31<EOR>" & vbCrLf &
+        "<CALL:5>W2AAA<QSO_DATE:8:D>20240101<MODE:3>FT8<DXCC:3>291<CQZ:1>4<STATE:2>NY<GRIDSQUARE:4>FN30<EOR>" & vbCrLf &
+        "<CALL:5>W3AAA<QSO_DATE:8:D>20240102<MODE:3>FT8<DXCC:3>291<QSL_RCVD:1>Y<EOR>" & vbCrLf
 
     ''' <summary>Shows a new Form1 on the log, as the program starts with it in its settings.</summary>
     Private Shared Function Open() As Form1
@@ -31,27 +33,29 @@ Public Class SummaryFT8MiniTests
     Sub SummarisesTheFT8QSOsOfTheLog()
         UI.Run(Sub()
                    Dim form = Open()
-                   ' QSO, DXCC, WAZ without zone 00, WAS for 291/110/006 only, 4-character grids.
-                   Assert.Equal("Worked 5 4 2 2 3", Row(form.DataGridView1, 0))
-                   Assert.Equal("Cfmd by QSL only 2 2 2 2 2", Row(form.DataGridView1, 1))
+                   ' QSO, DXCC, WAZ without zone 00, WAS for 291/110/006 only, 4-character grids; a record's
+                   ' missing zone, state or grid is not taken from the record before it.
+                   Assert.Equal("Worked 7 4 3 3 4", Row(form.DataGridView1, 0))
+                   Assert.Equal("Cfmd by QSL only 3 2 2 2 2", Row(form.DataGridView1, 1))
                    Assert.Equal("Cfmd by LoTW only 2 2 1 1 2", Row(form.DataGridView1, 2))
-                   Assert.Equal("Cfmd by QSL&LoTW 3 3 2 2 3", Row(form.DataGridView1, 3))
+                   Assert.Equal("Cfmd by QSL&LoTW 4 3 2 2 3", Row(form.DataGridView1, 3))
                    Assert.Equal("Cfmd by eQSL only 1 1 1 1 1", Row(form.DataGridView1, 4))
                    ' A row a year, newest first.
-                   Assert.Equal("2023 2 2 2 0 1", Row(form.DataGridView2, 0))
-                   Assert.Equal("2022 3 2 2 2 2", Row(form.DataGridView2, 1))
-                   Assert.Equal({"2022 HI", "2022 MA"}, form.ListBox1.Items.Cast(Of String)())
-                   Assert.Equal("SummaryFT8Mini     6 QSOs in test.adi", form.Text)
+                   Assert.Equal("2024 2 1 1 1 1", Row(form.DataGridView2, 0))
+                   Assert.Equal("2023 2 2 2 0 1", Row(form.DataGridView2, 1))
+                   Assert.Equal("2022 3 2 2 2 2", Row(form.DataGridView2, 2))
+                   Assert.Equal({"2022 HI", "2022 MA", "2024 NY"}, form.ListBox1.Items.Cast(Of String)())
+                   Assert.Equal("SummaryFT8Mini     8 QSOs in test.adi", form.Text)
                    ' The chart binds the year rows as the grid shows them.
                    Dim qso = form.Chart1.Series("QSO").Points
-                   Assert.Equal({"2023", "2022"}, qso.Select(Function(p) p.AxisLabel))
-                   Assert.Equal({2.0, 3.0}, qso.Select(Function(p) p.YValues(0)))
+                   Assert.Equal({"2024", "2023", "2022"}, qso.Select(Function(p) p.AxisLabel))
+                   Assert.Equal({2.0, 2.0, 3.0}, qso.Select(Function(p) p.YValues(0)))
                    Assert.Equal(AxisType.Secondary, form.Chart1.Series("DXCC").YAxisType)
 
                    form.CheckBox1.Checked = False
                    Assert.Equal("2022", CStr(form.DataGridView2.Rows(0).Cells(0).Value))
                    form.CheckBox1.Checked = True
-                   Assert.Equal("2023", CStr(form.DataGridView2.Rows(0).Cells(0).Value))
+                   Assert.Equal("2024", CStr(form.DataGridView2.Rows(0).Cells(0).Value))
                    form.Close()
                End Sub)
     End Sub

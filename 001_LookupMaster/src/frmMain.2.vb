@@ -550,7 +550,7 @@ Partial Public Class frmMain
 
     Public Sub QRZLogIn()
         TextBox1.Text = ""
-        WebBrowser1.Navigate("https://xmldata.qrz.com/xml/?username=" & userName & ";password=" & passWord)
+        WebBrowser1.Navigate("https://xmldata.qrz.com/xml/?username=" & Uri.EscapeDataString(userName) & ";password=" & Uri.EscapeDataString(passWord))
     End Sub
     Private Sub QRZSearch()
         If searchCall = "" Then Exit Sub

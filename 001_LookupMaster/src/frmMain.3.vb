@@ -94,7 +94,7 @@ Partial Public Class frmMain
             strCall = UCase(strCall)
             ' ADIF field form is <NAME:length>value, with the length taken from the text after
             ' upper-casing.
-            adifCall = "<CALLSIGN:" & Str(Len(strCall)) & ">" & strCall
+            adifCall = "<CALLSIGN:" & CStr(Len(strCall)) & ">" & strCall
         End If
 
         If InStr(TextBox1.Text, "<nickname>") <> 0 Then
@@ -163,7 +163,7 @@ Partial Public Class frmMain
             strQTH = ""
         End If
         ' Built even when addr2 is absent, giving a zero-length QTH field.
-        adifQTH = "<QTH:" & Str(Len(strQTH)) & ">" & strQTH
+        adifQTH = "<QTH:" & CStr(Len(strQTH)) & ">" & strQTH
 
         If InStr(TextBox1.Text, "<zip>") <> 0 Then
             posFrom = InStr(TextBox1.Text, "<zip>")
@@ -187,7 +187,7 @@ Partial Public Class frmMain
                 strDXCC = "0" & strDXCC
             End If
         End If
-        adifDXCC = "<DXCC:" & Str(Len(strDXCC)) & ">" & strDXCC
+        adifDXCC = "<DXCC:" & CStr(Len(strDXCC)) & ">" & strDXCC
 
 
         ' Only these three entities read state and county. For any other entity, strState and
@@ -223,8 +223,8 @@ Partial Public Class frmMain
         ' A county is never sent without a state.
         If strState = "" Then strCounty = ""
 
-        adifState = "<STATE:" & Str(Len(strState)) & ">" & strState
-        adifCNTY = "<CNTY:" & Str(Len(strCounty)) & ">" & strCounty
+        adifState = "<STATE:" & CStr(Len(strState)) & ">" & strState
+        adifCNTY = "<CNTY:" & CStr(Len(strCounty)) & ">" & strCounty
 
         If InStr(TextBox1.Text, "<land>") <> 0 Then
             posFrom = InStr(TextBox1.Text, "<land>")
@@ -238,13 +238,13 @@ Partial Public Class frmMain
         If InStr(TextBox1.Text, "<grid>") <> 0 Then
             posFrom = InStr(TextBox1.Text, "<grid>")
             posTo = InStr(TextBox1.Text, "</grid>")
-            ' Always takes six characters after "<grid>", whatever the position of "</grid>".
-            lenGrid = 6
+            ' Takes the characters up to "</grid>", at most six.
+            lenGrid = Math.Min(posTo - posFrom - 6, 6)
             strGrid = Mid(TextBox1.Text, posFrom + 6, lenGrid)
         Else
             strGrid = ""
         End If
-        adifGrid = "<GRIDSQUARE:" & Str(Len(strGrid)) & ">" & strGrid
+        adifGrid = "<GRIDSQUARE:" & CStr(Len(strGrid)) & ">" & strGrid
 
         If InStr(TextBox1.Text, "<iota>") <> 0 Then
             posFrom = InStr(TextBox1.Text, "<iota>")
@@ -254,7 +254,7 @@ Partial Public Class frmMain
         Else
             strIOTA = ""
         End If
-        adifIOTA = "<IOTA:" & Str(Len(strIOTA)) & ">" & strIOTA
+        adifIOTA = "<IOTA:" & CStr(Len(strIOTA)) & ">" & strIOTA
 
 
         ' Matches only when the value begins with 1 right after the tag. The badges are only
@@ -331,7 +331,7 @@ Partial Public Class frmMain
 
         ' Built after the With block because Label1 holds the nickname when one exists, else the
         ' first name.
-        adifName = "<NAME:" & Str(Len(frmQRZxml.Label1.Text)) & ">" & frmQRZxml.Label1.Text
+        adifName = "<NAME:" & CStr(Len(frmQRZxml.Label1.Text)) & ">" & frmQRZxml.Label1.Text
 
         ' TransferCheck runs on every lookup; Transfer follows only when auto-transfer is checked.
         TransferCheck()
@@ -390,7 +390,7 @@ Partial Public Class frmMain
         sw.Stop()
         Timer4.Enabled = False
         sw.Reset()
-        WebBrowser2.Navigate("https://hamqth.com/xml.php?u=" & userName2 & "&p=" & passWord2)
+        WebBrowser2.Navigate("https://hamqth.com/xml.php?u=" & Uri.EscapeDataString(userName2) & "&p=" & Uri.EscapeDataString(passWord2))
     End Sub
 
     Private Sub HamQTHxmlSearch()

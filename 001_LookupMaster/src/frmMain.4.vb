@@ -16,7 +16,7 @@ Partial Public Class frmMain
             lenCall = posTo - posFrom - 10
             strCall = Mid(TextBox2.Text, posFrom + 10, lenCall)
             strCall = UCase(strCall)
-            adifCall = "<CALLSIGN:" & Str(Len(strCall)) & ">" & strCall
+            adifCall = "<CALLSIGN:" & CStr(Len(strCall)) & ">" & strCall
             Label5.Text = strCall & " found"
             Label6.Text = strCall & " found"
             Label5.BackColor = Color.LightYellow
@@ -47,7 +47,7 @@ Partial Public Class frmMain
         Else
             strFname = ""
         End If
-        adifName = "<NAME:" & Str(Len(strFname)) & ">" & strFname
+        adifName = "<NAME:" & CStr(Len(strFname)) & ">" & strFname
 
         If InStr(TextBox2.Text, "<qth>") <> 0 Then
             posFrom = InStr(TextBox2.Text, "<qth>")
@@ -57,7 +57,7 @@ Partial Public Class frmMain
         Else
             strQTH = ""
         End If
-        adifQTH = "<QTH:" & Str(Len(strQTH)) & ">" & strQTH
+        adifQTH = "<QTH:" & CStr(Len(strQTH)) & ">" & strQTH
 
         If InStr(TextBox2.Text, "<country>") <> 0 Then
             posFrom = InStr(TextBox2.Text, "<country>")
@@ -89,8 +89,8 @@ Partial Public Class frmMain
         ' This must run after strCountry, strDistrict and lenDistrict are set, because it reads
         ' all three.
         StateCNTYCheck()
-        adifState = "<STATE:" & Str(Len(strState)) & ">" & strState
-        adifCNTY = "<CNTY:" & Str(Len(strCounty)) & ">" & strCounty
+        adifState = "<STATE:" & CStr(Len(strState)) & ">" & strState
+        adifCNTY = "<CNTY:" & CStr(Len(strCounty)) & ">" & strCounty
 
         If InStr(TextBox2.Text, "<grid>") <> 0 Then
             posFrom = InStr(TextBox2.Text, "<grid>")
@@ -100,7 +100,7 @@ Partial Public Class frmMain
         Else
             strGrid = ""
         End If
-        adifGrid = "<GRIDSQUARE:" & Str(Len(strGrid)) & ">" & strGrid
+        adifGrid = "<GRIDSQUARE:" & CStr(Len(strGrid)) & ">" & strGrid
 
         If InStr(TextBox2.Text, "<iota>") <> 0 Then
             posFrom = InStr(TextBox2.Text, "<iota>")
@@ -111,7 +111,7 @@ Partial Public Class frmMain
         Else
             strIOTA = ""
         End If
-        adifIOTA = "<IOTA:" & Str(Len(strIOTA)) & ">" & strIOTA
+        adifIOTA = "<IOTA:" & CStr(Len(strIOTA)) & ">" & strIOTA
 
         ' These flags only ever turn green. HamQTHxmlAllClear must run first to reset them to
         ' gray.

@@ -36,9 +36,9 @@ Partial Public Class frmMain
                 strCall = Mid(TextBox3.Text, posFrom + 9, lenCall)
             End If
             strCall = UCase(strCall)
-            ' Str puts a leading space before a non-negative number, so the tag reads like
-            ' "<CALLSIGN: 5>K1ABC".
-            adifCall = "<CALLSIGN:" & Str(Len(strCall)) & ">" & strCall
+            ' CStr gives the length with no padding, so the tag reads like
+            ' "<CALLSIGN:5>K1ABC".
+            adifCall = "<CALLSIGN:" & CStr(Len(strCall)) & ">" & strCall
             Label5.Text = strCall & " found"
             Label6.Text = strCall & " found"
             Label5.BackColor = Color.LightYellow
@@ -63,7 +63,7 @@ Partial Public Class frmMain
         Else
             strFname = ""
         End If
-        adifName = "<NAME:" & Str(Len(strFname)) & ">" & strFname
+        adifName = "<NAME:" & CStr(Len(strFname)) & ">" & strFname
 
         posFrom = InStr(TextBox3.Text, "<COUNTRY:")
         If posFrom <> 0 Then
@@ -108,8 +108,8 @@ Partial Public Class frmMain
         If strState = "" Then
             strCounty = ""
         End If
-        adifState = "<STATE:" & Str(Len(strState)) & ">" & strState
-        adifCNTY = "<CNTY:" & Str(Len(strCounty)) & ">" & strCounty
+        adifState = "<STATE:" & CStr(Len(strState)) & ">" & strState
+        adifCNTY = "<CNTY:" & CStr(Len(strCounty)) & ">" & strCounty
 
         posFrom = InStr(TextBox3.Text, "<QTH:")
         If posFrom <> 0 Then
@@ -123,7 +123,7 @@ Partial Public Class frmMain
         Else
             strQTH = ""
         End If
-        adifQTH = "<QTH:" & Str(Len(strQTH)) & ">" & strQTH
+        adifQTH = "<QTH:" & CStr(Len(strQTH)) & ">" & strQTH
         ' A 6-character locator is preferred. The 4-character one is used only when no 6-character
         ' tag exists. "<GRIDSQUARE:6>" is 14 characters long, so the value starts at +14.
         posFrom = InStr(TextBox3.Text, "<GRIDSQUARE:6>")
@@ -139,7 +139,7 @@ Partial Public Class frmMain
                 strGrid = ""
             End If
         End If
-        adifGrid = "<GRIDSQUARE:" & Str(Len(strGrid)) & ">" & strGrid
+        adifGrid = "<GRIDSQUARE:" & CStr(Len(strGrid)) & ">" & strGrid
 
         ' Only an island reference tagged with length 6 is read. Any other length leaves it blank.
         posFrom = InStr(TextBox3.Text, "<IOTA:6>")
@@ -149,7 +149,7 @@ Partial Public Class frmMain
         Else
             strIOTA = ""
         End If
-        adifIOTA = "<IOTA:" & Str(Len(strIOTA)) & ">" & strIOTA
+        adifIOTA = "<IOTA:" & CStr(Len(strIOTA)) & ">" & strIOTA
         ' These checks only ever turn a label green. HamQTHadifAllClear is what sets them back to
         ' gray.
         If InStr(TextBox3.Text, "<QSL:1>Y") <> 0 Then
@@ -169,6 +169,7 @@ Partial Public Class frmMain
             If Mid(TextBox3.Text, posFrom + 10, 1) = ">" Then
                 lenaddress = Val(Mid(TextBox3.Text, posFrom + 9, 1))
                 address = Mid(TextBox3.Text, posFrom + 11, lenaddress)
+                address2 = Mid(TextBox3.Text, posFrom + 11, lenaddress)
             ElseIf Mid(TextBox3.Text, posFrom + 11, 1) = ">" Then
                 lenaddress = Val(Mid(TextBox3.Text, posFrom + 9, 2))
                 address = Mid(TextBox3.Text, posFrom + 12, lenaddress)
@@ -259,7 +260,7 @@ Partial Public Class frmMain
         Label5.Text = "Searching..."
         Label6.Text = "Searching..."
         TextBox4.Text = ""
-        WebBrowser4.Navigate("https://hamcall.net/call?username=" & userName4 & "&password=" & passWord4 & "&rawlookup=1&callsign=" & searchCall & "&PROGRAM=Logger32")
+        WebBrowser4.Navigate("https://hamcall.net/call?username=" & Uri.EscapeDataString(userName4) & "&password=" & Uri.EscapeDataString(passWord4) & "&rawlookup=1&callsign=" & searchCall & "&PROGRAM=Logger32")
     End Sub
 
 End Class

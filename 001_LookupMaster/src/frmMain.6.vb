@@ -129,9 +129,9 @@ Partial Public Class frmMain
                 posTo = InStr(TextBox4.Text, Chr(ascii + cntChr))
                 If posTo <> 0 Then
                     strGrid = Mid(TextBox4.Text, posFrom + 1, posTo - posFrom - 1)
-                    ' Str puts a leading space before a non-negative number, so a 4-character grid
-                    ' gives "<GRIDSQUARE: 4>" followed by the grid.
-                    adifGrid = "<GRIDSQUARE:" & Str(Len(strGrid)) & ">" & strGrid
+                    ' CStr gives the length with no padding, so a 4-character grid
+                    ' gives "<GRIDSQUARE:4>" followed by the grid.
+                    adifGrid = "<GRIDSQUARE:" & CStr(Len(strGrid)) & ">" & strGrid
                     Exit For
                 End If
             Next cntChr
@@ -172,7 +172,7 @@ Partial Public Class frmMain
             ' This takes a fixed 6 characters after the marker, which is the length of a reference
             ' such as "EU-005". Shorter or longer values are not detected.
             strIOTA = Mid(TextBox4.Text, posFrom + 1, 6)
-            adifIOTA = "<IOTA:" & Str(Len(strIOTA)) & ">" & strIOTA
+            adifIOTA = "<IOTA:" & CStr(Len(strIOTA)) & ">" & strIOTA
         Else
             strIOTA = ""
             adifIOTA = ""
@@ -200,11 +200,11 @@ Partial Public Class frmMain
             strCounty = ""
         End If
 
-        ' Every field is rebuilt, even when it is empty. An empty name gives "<NAME: 0>".
-        adifName = "<NAME:" & Str(Len(strName)) & ">" & strName
-        adifQTH = "<QTH:" & Str(Len(strQTH)) & ">" & strQTH
-        adifState = "<STATE:" & Str(Len(strState)) & ">" & strState
-        adifCNTY = "<CNTY:" & Str(Len(strCounty)) & ">" & strCounty
+        ' Every field is rebuilt, even when it is empty. An empty name gives "<NAME:0>".
+        adifName = "<NAME:" & CStr(Len(strName)) & ">" & strName
+        adifQTH = "<QTH:" & CStr(Len(strQTH)) & ">" & strQTH
+        adifState = "<STATE:" & CStr(Len(strState)) & ">" & strState
+        adifCNTY = "<CNTY:" & CStr(Len(strCounty)) & ">" & strCounty
 
         With frmHamCall
             .Label1.Text = searchCall
@@ -271,7 +271,7 @@ Partial Public Class frmMain
     End Sub
 
     Sub QRZRULogIn()
-        Me.WebBrowser5.Navigate("https://api.qrz.ru/login?u=" & userName5 & "&p=" & passWord5 & "&agent = GALRENIA_Logger32")
+        Me.WebBrowser5.Navigate("https://api.qrz.ru/login?u=" & Uri.EscapeDataString(userName5) & "&p=" & Uri.EscapeDataString(passWord5) & "&agent=GALRENIA_Logger32")
     End Sub
 
     Private Sub QRZRUSearch()
@@ -321,7 +321,7 @@ Partial Public Class frmMain
             posFrom = InStr(TextBox5.Text, "<call>") + 6
             lenCall = InStr(TextBox5.Text, "</call>") - posFrom
             strCall = Mid(TextBox5.Text, posFrom, lenCall)
-            adifCall = "<CALLSIGN:" & Str(Len(strCall)) & ">" & strCall
+            adifCall = "<CALLSIGN:" & CStr(Len(strCall)) & ">" & strCall
             Label5.Text = strCall & " found"
             Label5.BackColor = Color.LightYellow
         Else
@@ -339,7 +339,7 @@ Partial Public Class frmMain
             strName = Replace(strName, ", ", " ")
             strName = Replace(strName, "*", "")
             strName = Replace(strName, "(", "")
-            strName = Replace(strName, ") Then", "")
+            strName = Replace(strName, ")", "")
             Dim spl = Split(strName, " ")
             strName = spl(0)
         Else
@@ -355,8 +355,6 @@ Partial Public Class frmMain
             posTo = InStr(TextBox5.Text, "</ename>")
             lenEName = posTo - posFrom - 7
             strName = Mid(TextBox5.Text, posFrom + 7, lenEName)
-        Else
-            strName = ""
         End If
 
         ' strState and strCounty below depend on strCountry, so this step must come first.
@@ -420,12 +418,12 @@ Partial Public Class frmMain
 
         ' Fields that the reply did not supply are still written, with length 0, because
         ' QRZRUAllClear emptied them before the search.
-        adifName = "<NAME:" & Str(Len(strName)) & ">" & strName
-        adifQTH = "<QTH:" & Str(Len(strQTH)) & ">" & strQTH
-        adifState = "<STATE:" & Str(Len(strState)) & ">" & strState
-        adifCNTY = "<CNTY:" & Str(Len(strCounty)) & ">" & strCounty
-        adifGrid = "<GRIDSQUARE:" & Str(Len(strGrid)) & ">" & strGrid
-        adifIOTA = "<IOTA:" & Str(Len(strIOTA)) & ">" & strIOTA
+        adifName = "<NAME:" & CStr(Len(strName)) & ">" & strName
+        adifQTH = "<QTH:" & CStr(Len(strQTH)) & ">" & strQTH
+        adifState = "<STATE:" & CStr(Len(strState)) & ">" & strState
+        adifCNTY = "<CNTY:" & CStr(Len(strCounty)) & ">" & strCounty
+        adifGrid = "<GRIDSQUARE:" & CStr(Len(strGrid)) & ">" & strGrid
+        adifIOTA = "<IOTA:" & CStr(Len(strIOTA)) & ">" & strIOTA
 
         With frmQRZRUxml
             .Label1.Text = strCall
@@ -486,7 +484,7 @@ Partial Public Class frmMain
     End Sub
 
     Sub QRZCQLogin()
-        Me.WebBrowser6.Navigate("https://ssl.qrzcq.com/xml?username=" & userName6 & "&password=" & passWord6 & "&agent=Program")
+        Me.WebBrowser6.Navigate("https://ssl.qrzcq.com/xml?username=" & Uri.EscapeDataString(userName6) & "&password=" & Uri.EscapeDataString(passWord6) & "&agent=Program")
     End Sub
 
     Private Sub QRZCQSearch()

@@ -72,9 +72,9 @@ Partial Public Class frmMain
             lenCall = posTo - posFrom - 6
             strCall = Mid(TextBox6.Text, posFrom + 6, lenCall)
             strCall = UCase(strCall)
-            ' Str puts a leading space before a non-negative number, so a four-character call
-            ' gives "<CALLSIGN: 4>" followed by the call.
-            adifCall = "<CALLSIGN:" & Str(Len(strCall)) & ">" & strCall
+            ' CStr gives the length with no padding, so a four-character call
+            ' gives "<CALLSIGN:4>" followed by the call.
+            adifCall = "<CALLSIGN:" & CStr(Len(strCall)) & ">" & strCall
             Label5.Text = searchCall + "  found"
             Label6.Text = searchCall + "  found"
             Label5.BackColor = Color.LightYellow
@@ -111,7 +111,7 @@ Partial Public Class frmMain
         Else
             strName = ""
         End If
-        adifName = "<NAME:" & Str(Len(strName)) & ">" & strName
+        adifName = "<NAME:" & CStr(Len(strName)) & ">" & strName
         'Search for <city> </city>
         If InStr(TextBox6.Text, "<city>") Then
             posFrom = InStr(TextBox6.Text, "<city>") + 6
@@ -121,7 +121,7 @@ Partial Public Class frmMain
         Else
             strQTH = ""
         End If
-        adifQTH = "<QTH:" & Str(Len(strQTH)) & ">" & strQTH
+        adifQTH = "<QTH:" & CStr(Len(strQTH)) & ">" & strQTH
         'Search for <dxcc> </dxcc>
         If InStr(TextBox6.Text, "<dxcc>") Then
             posFrom = InStr(TextBox6.Text, "<dxcc>")
@@ -141,6 +141,7 @@ Partial Public Class frmMain
 
             Case Else
 
+                strState = ""
                 GoTo SkipRest
 
         End Select
@@ -163,31 +164,30 @@ Partial Public Class frmMain
             strCounty = Mid(TextBox6.Text, posFrom + 8, lenCounty)
         Else
 ' Both routes meet here: the reply had no county tag, or the DXCC code was outside the three
-' listed. Either way state and county are blanked, so the ADIF carries zero-length STATE and CNTY
-' fields rather than leftovers from an earlier lookup.
+' listed, and the state was blanked before the jump. The county is blanked, so the ADIF carries a
+' zero-length CNTY field rather than a leftover from an earlier lookup.
 SkipRest:
-            strState = ""
             strCounty = ""
 
         End If
-        adifState = "<STATE:" & Str(Len(strState)) & ">" & strState
-        adifCNTY = "<CNTY:" & Str(Len(strCounty)) & ">" & strCounty
+        adifState = "<STATE:" & CStr(Len(strState)) & ">" & strState
+        adifCNTY = "<CNTY:" & CStr(Len(strCounty)) & ">" & strCounty
 
         'Search for <locator> </locator>
         If InStr(TextBox6.Text, "<locator>") Then
             posFrom = InStr(TextBox6.Text, "<locator>")
             posTo = InStr(TextBox6.Text, "</locator>")
-            lenGrid = 6
-            ' Always takes six characters after the 9-character "<locator>" tag, so longer
-            ' locators are cut to six.
+            lenGrid = Math.Min(posTo - posFrom - 9, 6)
+            ' Takes the characters between the 9-character "<locator>" tag and "</locator>", at
+            ' most six.
             strGrid = Mid(TextBox6.Text, posFrom + 9, lenGrid)
         Else
             strGrid = ""
         End If
-        adifGrid = "<GRIDSQUARE:" & Str(Len(strGrid)) & ">" & strGrid
+        adifGrid = "<GRIDSQUARE:" & CStr(Len(strGrid)) & ">" & strGrid
 
         strIOTA = ""
-        adifIOTA = "<IOTA:" & Str(Len(strIOTA)) & ">" & strIOTA
+        adifIOTA = "<IOTA:" & CStr(Len(strIOTA)) & ">" & strIOTA
 
 
         '<mqsl>1</mqsl>
@@ -271,7 +271,7 @@ SkipRest:
         If NameToolStripMenuItem1.Checked = False Then adifName = ""
 
         ' The callsign string is never part of this text. With only Name and Grid checked the
-        ' result looks like "<NAME: 3>Bob<GRIDSQUARE: 6>" followed by the grid.
+        ' result looks like "<NAME:3>Bob<GRIDSQUARE:6>" followed by the grid.
         sendADIF = adifName & adifQTH & adifState & adifCNTY & adifGrid & adifIOTA
         Label9.Text = sendADIF
 
@@ -314,7 +314,7 @@ SkipRest:
             sw.Stop()
             sw.Reset()
             Label6.Text = "QRZxml"
-            Label2.BackColor = Color.LightYellow
+            Label12.BackColor = Color.LightYellow
             Label5.Text = ""
             Label13.Text = "LookupMaster"
             HamQTHxmlToolStripMenuItem1.Checked = False

@@ -218,8 +218,8 @@ Public Class Form1
         posDXCC = InStr(strTemp, "<DXCC:")
         ' The length is read from the single digit after "<DXCC:", so the value starts at posDXCC
         ' + 8; for "<DXCC:3>291" the length is 3 and the value is "291". A length of 10 or more
-        ' would not be read in full.
-        lenDXCC = Val(Mid(strTemp, posDXCC + 6, 1))
+        ' would not be read in full. Without the tag the length is 0 and the code empty.
+        lenDXCC = If(posDXCC = 0, 0, Val(Mid(strTemp, posDXCC + 6, 1)))
         strDXCC = Mid(strTemp, posDXCC + 8, lenDXCC)
 
         posWAZ = InStr(strTemp, "<CQZ:") 'Zone Cqz
@@ -232,6 +232,8 @@ Public Class Form1
             Else
                 strWAZ = (Mid(strTemp, posWAZ + 7, 2))
             End If
+        Else
+            strWAZ = ""
         End If
 
         posGRID = InStr(strTemp, "<GRIDSQUARE:") 'GridSquare
@@ -241,6 +243,8 @@ Public Class Form1
             LenGRID = Val(Mid(strTemp, posGRID + 12, 1))
             strGRID = Mid(strTemp, posGRID + 14, LenGRID)
             strGRID = Mid(strGRID, 1, 4)
+        Else
+            strGRID = ""
         End If
 
         'QSO_Date
@@ -308,7 +312,7 @@ Public Class Form1
             End If
 
             If InStr(tempWASQSL, strWAS) = 0 Then
-                If (strDXCC = "006") Or (strDXCC = "110") Or (strDXCC = "291") Then
+                If ((strDXCC = "006") Or (strDXCC = "110") Or (strDXCC = "291")) And flagWAS Then
                     tempWASQSL = tempWASQSL & strWAS & vbCrLf
                     totalWASQSL = totalWASQSL + 1
                 End If
@@ -334,7 +338,7 @@ Public Class Form1
             End If
 
             If InStr(tempWASLOTW, strWAS) = 0 Then
-                If (strDXCC = "006") Or (strDXCC = "110") Or (strDXCC = "291") Then
+                If ((strDXCC = "006") Or (strDXCC = "110") Or (strDXCC = "291")) And flagWAS Then
                     tempWASLOTW = tempWASLOTW & strWAS & vbCrLf
                     totalWASLOTW = totalWASLOTW + 1
                 End If
@@ -360,7 +364,7 @@ Public Class Form1
             End If
 
             If InStr(tempWASQSL_LOTW, strWAS) = 0 Then
-                If (strDXCC = "006") Or (strDXCC = "110") Or (strDXCC = "291") Then
+                If ((strDXCC = "006") Or (strDXCC = "110") Or (strDXCC = "291")) And flagWAS Then
                     tempWASQSL_LOTW = tempWASQSL_LOTW & strWAS & vbCrLf
                     totalWASQSL_LOTW = totalWASQSL_LOTW + 1
                 End If
@@ -386,7 +390,7 @@ Public Class Form1
             End If
 
             If InStr(tempWASEQSL, strWAS) = 0 Then
-                If (strDXCC = "006") Or (strDXCC = "110") Or (strDXCC = "291") Then
+                If ((strDXCC = "006") Or (strDXCC = "110") Or (strDXCC = "291")) And flagWAS Then
                     tempWASEQSL = tempWASEQSL & strWAS & vbCrLf
                     totalWASEQSL = totalWASEQSL + 1
                 End If
@@ -415,7 +419,7 @@ Public Class Form1
             End If
 
             If tempYearWAS = "" Then
-                If (strDXCC = "006") Or (strDXCC = "110") Or (strDXCC = "291") Then
+                If ((strDXCC = "006") Or (strDXCC = "110") Or (strDXCC = "291")) And flagWAS Then
                     numYearWAS = numYearWAS + 1
                     tempYearWAS = strWAS & vbCrLf
                     ListBox1.Items.Add(tempYear & " " & strWAS)
@@ -442,7 +446,7 @@ Public Class Form1
                 End If
 
                 If InStr(tempYearWAS, strWAS) = 0 Then
-                    If (strDXCC = "006") Or (strDXCC = "110") Or (strDXCC = "291") Then
+                    If ((strDXCC = "006") Or (strDXCC = "110") Or (strDXCC = "291")) And flagWAS Then
                         numYearWAS = numYearWAS + 1
                         tempYearWAS = tempYearWAS & strWAS & vbCrLf
                         ListBox1.Items.Add(tempYear & " " & strWAS)
@@ -463,7 +467,7 @@ Public Class Form1
                 tempYear = strYear
                 tempYearDXCC = strDXCC & vbCrLf
                 tempYearWAZ = strWAZ & vbCrLf
-                If (strDXCC = "006") Or (strDXCC = "110") Or (strDXCC = "291") Then
+                If ((strDXCC = "006") Or (strDXCC = "110") Or (strDXCC = "291")) And flagWAS Then
                     tempYearWAS = strWAS & vbCrLf
                     ListBox1.Items.Add(tempYear & " " & strWAS)
                 End If
@@ -472,7 +476,7 @@ Public Class Form1
                 numYear = 1
                 numYearDXCC = 1
                 numYearWAZ = 1
-                numYearWAS = 0
+                numYearWAS = If(tempYearWAS = "", 0, 1)
                 numYearGRID = 1
             End If
         End If
@@ -618,7 +622,7 @@ Public Class Form1
     ''' log is read on the next start.
     ''' </summary>
     Private Sub OpenADIFToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenADIFToolStripMenuItem.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         FileName = OpenFileDialog1.FileName
         FileTitle = Path.GetFileName(FileName)
         TextBox1.Text = FileName

@@ -239,7 +239,7 @@ Public Class Server
         Dim r = Record(callsign)
         If r Is Nothing Then Return Nothing
         Return head & "<Callsign>" & vbLf & Tag("call", UCase(callsign)) & " " & Tag("name", Trim(Field(r, "fname") & " " & Field(r, "name"))) &
-            Tag("ename", If(Field(r, "ename") <> "", Field(r, "ename"), Field(r, "fname"))) & Tag("country_id", Field(r, "country_id")) &
+            Tag("ename", Field(r, "ename")) & Tag("country_id", Field(r, "country_id")) &
             Tag("state", Field(r, "state")) & Tag("qthloc", Field(r, "grid")) & Tag("is_mailqsl", Flag(r, "qsl", "Y", "N")) &
             Tag("is_lotw", Flag(r, "lotw", "Y", "N")) & Tag("is_eqsl", Flag(r, "eqsl", "Y", "N")) &
             Tag("othercall", Field(r, "othercall")) & "</Callsign>" & vbLf & tail

@@ -71,6 +71,6 @@ Partial Public Class frmMain
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' PostMessage queues command 29 for L32hWnd and returns without waiting for the other
         ' application to handle it.
-        PostMessage(L32hWnd, L32Msg, New IntPtr(29), New IntPtr(0))
+        PostMessage(L32hWnd, L32Msg, 29, 0)
     End Sub
 End Class

@@ -108,7 +108,6 @@ Partial Public Class frmMain
         Dim boolFound As Boolean = False
         Dim sMessage As String = ""
         ' Encoding.Default reads the file in the system ANSI code page.
-        Dim FileName As String = Module1.FileName
         'open text file for reading
         Using sr As New StreamReader(FileName, System.Text.Encoding.Default)
             'Loop through all lines of the text file

@@ -36,8 +36,7 @@ Partial Public Class frmMain
         Label12.BackColor = Color.LightGreen
 
         If InStr(TextBox6.Text, "<Error>Not found") <> 0 Then
-            Dim callNotFound As String = searchCall + " not found"
-            Label5.Text = callNotFound
+            Label5.Text = searchCall + " not found"
             Label5.BackColor = Color.LightYellow
             Exit Sub
         End If
@@ -277,10 +276,8 @@ SkipRest:
 
     End Sub
     Private Sub Transfer()
-        Dim OCmatch As Boolean = True
         ' When flagUpdate is True nothing is sent, and the field strings are left as they are.
-        OCmatch = flagUpdate
-        Select Case OCmatch
+        Select Case flagUpdate
             Case False
                 If Len(sendADIF) > 0 And Logger32TextBoxhWnd <> Nothing Then
                     ' Message 12 is WM_SETTEXT, which replaces the whole text of the logbook's
@@ -626,7 +623,6 @@ SkipRest:
     End Sub
 
     Private Sub Label5_Click(sender As Object, e As EventArgs) Handles Label5.Click
-        Dim ua As Boolean
     End Sub
 
     Private Sub Timer4_Tick(sender As Object, e As EventArgs) Handles Timer4.Tick

@@ -655,7 +655,7 @@ Public Class Form1
             Chart1.Series(strColName).ChartType = DataVisualization.Charting.SeriesChartType.Bar
             Chart1.Series(strColName).Label = ""
             Chart1.Series(strColName).Font = New Font("Arial", 8, FontStyle.Bold)
-            Chart1.Series(strColName).XValueMember = dataSetBLL.Tables(0).Columns(0).ColumnName.ToString
+            Chart1.Series(strColName).XValueMember = dataSetBLL.Tables(0).Columns(0).ColumnName
 
             Chart1.ChartAreas(0).AxisX.MajorGrid.Enabled = False 'Delete 
             Chart1.ChartAreas(0).AxisX.MinorGrid.Enabled = False 'Lines 
@@ -787,7 +787,7 @@ Public Class Form1
     Private Sub Form1_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' The height is written as text, and GetPrivateProfileInt parses it back on the next
         ' start.
-        Dim ret As Integer = WritePrivateProfileString("User", "Height", Me.Height, FileNameINI) 'Write Height
+        WritePrivateProfileString("User", "Height", Me.Height, FileNameINI) 'Write Height
     End Sub
 
 

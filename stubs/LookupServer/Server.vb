@@ -95,11 +95,6 @@ Public Class Server
         Return "HTTP 404 Not Found"
     End Function
 
-    Private Function Arg(query As Dictionary(Of String, String), name As String) As String
-        Dim value As String = Nothing
-        Return If(query.TryGetValue(name, value), value, "")
-    End Function
-
     ''' <summary>The user row of this service, name and password, or Nothing.</summary>
     Private Function LogIn(service As String, name As String, password As String) As String()
         Return users.FirstOrDefault(Function(u) u(1) = service AndAlso u(2) = name AndAlso u(3) = password)
@@ -122,6 +117,7 @@ Public Class Server
         Return If(calls.TryGetValue(callsign, r), r, Nothing)
     End Function
 
+    ''' <summary>The value under the name in a query or a call's record, or "".</summary>
     Private Shared Function Field(r As Dictionary(Of String, String), name As String) As String
         Dim value As String = Nothing
         Return If(r.TryGetValue(name, value), value, "")
@@ -140,15 +136,15 @@ Public Class Server
         Dim head = "<?xml version=""1.0"" encoding=""utf-8"" ?>" & vbLf & "<QRZDatabase version=""1.34"">" & vbLf
         Dim user As String()
         If query.ContainsKey("username") Then
-            user = LogIn("QRZxml", Arg(query, "username"), Arg(query, "password"))
+            user = LogIn("QRZxml", Field(query, "username"), Field(query, "password"))
             If user Is Nothing Then Return head & "<Session><Error>Username/password incorrect</Error></Session>" & vbLf & "</QRZDatabase>"
             Return head & "<Session><Key>" & NewKey(user) & "</Key><SubExp>" & user(4) & "</SubExp></Session>" & vbLf & "</QRZDatabase>"
         End If
-        Dim key = Arg(query, "s")
+        Dim key = Field(query, "s")
         user = Session("QRZxml", key)
         If user Is Nothing Then Return head & "<Session><Error>Session Timeout</Error></Session>" & vbLf & "</QRZDatabase>"
         Dim sessionBlock = "<Session><Key>" & key & "</Key><SubExp>" & user(4) & "</SubExp></Session>" & vbLf & "</QRZDatabase>"
-        Dim callsign = Arg(query, "callsign")
+        Dim callsign = Field(query, "callsign")
         Dim r = Record(callsign)
         If r Is Nothing Then Return head & "<Session><Error>Not found: " & callsign & "</Error><Key>" & key & "</Key></Session>" & vbLf & "</QRZDatabase>"
         Return head & "<Callsign>" & vbLf & Tag("call", LCase(callsign)) & Tag("nickname", Field(r, "nickname")) &
@@ -164,13 +160,13 @@ Public Class Server
         Dim head = "<?xml version=""1.0""?>" & vbLf & "<HamQTH version=""2.8"">" & vbLf
         Dim tail = "</HamQTH>" & vbLf
         If query.ContainsKey("u") Then
-            Dim user = LogIn("HamQTHxml", Arg(query, "u"), Arg(query, "p"))
+            Dim user = LogIn("HamQTHxml", Field(query, "u"), Field(query, "p"))
             If user Is Nothing Then Return head & "<session>" & vbLf & " <error>Wrong user name or password</error>" & vbLf & "</session>" & vbLf & tail
             Return head & "<session>" & vbLf & " <session_id>" & NewKey(user) & "</session_id>" & vbLf & "</session>" & vbLf & tail
         End If
-        Dim key = Arg(query, "id")
+        Dim key = Field(query, "id")
         If Session("HamQTHxml", key) Is Nothing Then Return head & "<session>" & vbLf & " <error>Session does not exist or expired</error>" & vbLf & "</session>" & vbLf & tail
-        Dim callsign = Arg(query, "callsign")
+        Dim callsign = Field(query, "callsign")
         Dim r = Record(callsign)
         If r Is Nothing Then Return head & "<session>" & vbLf & " <error>Callsign not found</error>" & vbLf & " <session_id>" & key & "</session_id>" & vbLf & "</session>" & vbLf & tail
         Dim us = Field(r, "country") = "United States"
@@ -190,8 +186,8 @@ Public Class Server
     End Function
 
     Private Function HamQthAdif(query As Dictionary(Of String, String)) As String
-        If LogIn("HamQTHadif", Arg(query, "u"), Arg(query, "p")) Is Nothing Then Return "Wrong user name or password"
-        Dim callsign = Arg(query, "callsign")
+        If LogIn("HamQTHadif", Field(query, "u"), Field(query, "p")) Is Nothing Then Return "Wrong user name or password"
+        Dim callsign = Field(query, "callsign")
         Dim r = Record(callsign)
         If r Is Nothing Then Return "Callsign not found"
         Dim lines = {Trim(Field(r, "fname") & " " & Field(r, "name")), Field(r, "addr1"),
@@ -209,8 +205,8 @@ Public Class Server
     ''' 218 is written, so each field ends at the next one; the IOTA reference after 218 comes last.
     ''' </summary>
     Private Function HamCall(query As Dictionary(Of String, String)) As String
-        If LogIn("HamCall", Arg(query, "username"), Arg(query, "password")) Is Nothing Then Return "ERROR: login incorrect or expired"
-        Dim r = Record(Arg(query, "callsign"))
+        If LogIn("HamCall", Field(query, "username"), Field(query, "password")) Is Nothing Then Return "ERROR: login incorrect or expired"
+        Dim r = Record(Field(query, "callsign"))
         If r Is Nothing Then Return "NOT FOUND"
         Dim us = Field(r, "country") = "United States"
         Dim values As New Dictionary(Of Integer, String) From {
@@ -218,7 +214,7 @@ Public Class Server
             {189, If(us, "USA", UCase(Field(r, "country")))}, {191, Field(r, "addr2")},
             {192, If(us, Field(r, "state"), Field(r, "addr2"))}, {198, Field(r, "county")}, {202, Field(r, "grid")},
             {204, Field(r, "othercall")}, {208, Field(r, "qslmgr")}, {218, Field(r, "iota")}}
-        Dim reply As New StringBuilder(UCase(Arg(query, "callsign")))
+        Dim reply As New StringBuilder(UCase(Field(query, "callsign")))
         For code = 181 To 218
             reply.Append(ChrW(code)).Append(If(values.ContainsKey(code), values(code), ""))
         Next
@@ -230,12 +226,12 @@ Public Class Server
         Dim head = "<?xml version=""1.0"" encoding=""utf-8"" ?>" & vbLf & "<QRZDatabase version=""1.0"">" & vbLf
         Dim tail = "</QRZDatabase>" & vbLf
         If query.ContainsKey("u") Then
-            Dim user = LogIn("QRZRUxml", Arg(query, "u"), Arg(query, "p"))
+            Dim user = LogIn("QRZRUxml", Field(query, "u"), Field(query, "p"))
             If user Is Nothing Then Return head & "<Session><error>Wrong username or password</error></Session>" & vbLf & tail
             Return head & "<Session><session_id>" & NewKey(user) & "</session_id></Session>" & vbLf & tail
         End If
-        If Session("QRZRUxml", Arg(query, "id")) Is Nothing Then Return head & "<Session><error>Session does not exist</error></Session>" & vbLf & tail
-        Dim callsign = Arg(query, "callsign")
+        If Session("QRZRUxml", Field(query, "id")) Is Nothing Then Return head & "<Session><error>Session does not exist</error></Session>" & vbLf & tail
+        Dim callsign = Field(query, "callsign")
         Dim r = Record(callsign)
         If r Is Nothing Then Return Nothing
         Return head & "<Callsign>" & vbLf & Tag("call", UCase(callsign)) & " " & Tag("name", Trim(Field(r, "fname") & " " & Field(r, "name"))) &
@@ -250,14 +246,14 @@ Public Class Server
         Dim tail = "</QRZCQDatabase>" & vbLf
         Dim user As String()
         If query.ContainsKey("username") Then
-            user = LogIn("QRZCQxml", Arg(query, "username"), Arg(query, "password"))
+            user = LogIn("QRZCQxml", Field(query, "username"), Field(query, "password"))
             If user Is Nothing Then Return head & "<Session><Error>Password Incorrect</Error></Session>" & vbLf & tail
             Return head & "<Session><Key>" & NewKey(user) & "</Key><SubExp>" & user(4) & "</SubExp></Session>" & vbLf & tail
         End If
-        Dim key = Arg(query, "s")
+        Dim key = Field(query, "s")
         user = Session("QRZCQxml", key)
         If user Is Nothing Then Return head & "<Session><Error>Session Timeout</Error></Session>" & vbLf & tail
-        Dim callsign = Arg(query, "callsign")
+        Dim callsign = Field(query, "callsign")
         Dim r = Record(callsign)
         If r Is Nothing Then Return head & "<Session><Error>Not found: " & callsign & "</Error></Session>" & vbLf & tail
         Return head & "<Callsign>" & vbLf & Tag("call", UCase(callsign)) & Tag("name", Trim(Field(r, "fname") & " " & Field(r, "name"))) &

@@ -7,7 +7,7 @@ Imports System.Runtime.InteropServices
 ''' </summary>
 Public Class Calls
 
-    Private Const WM_SETTEXT As Integer = 12
+    Friend Const WM_SETTEXT As Integer = 12
     Private Shared ReadOnly messages As New Dictionary(Of String, Integer)
 
     Public Shared Function Dispatch(name As String, a As Long, b As Long, c As Long, d As Long) As Long

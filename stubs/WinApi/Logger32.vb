@@ -7,7 +7,6 @@
 Public Class Logger32
     Inherits Form
 
-    Private Const WM_SETTEXT As Integer = 12
     Private ReadOnly names As New Dictionary(Of Integer, String)
     Private ReadOnly taken As String() = Split(Environ("LOGGER32_TAKEN"), ",")
     Private client, display As IntPtr
@@ -59,7 +58,7 @@ Public Class Logger32
 
     ''' <summary>Writes the text into LookupMaster's display window.</summary>
     Private Sub Write(text As String)
-        If display <> IntPtr.Zero Then Calls.SendMessage(display, WM_SETTEXT, text)
+        If display <> IntPtr.Zero Then Calls.SendMessage(display, Calls.WM_SETTEXT, text)
     End Sub
 
     Private Sub SendCall()
